@@ -18,9 +18,6 @@ Public Class DlgDev
 
         Cancel = e.Cancel
 
-        ' DlgDevコマンドフォームをクローズ
-        Me.Dispose()
-
         e.Cancel = Cancel
 
     End Sub

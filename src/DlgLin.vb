@@ -151,7 +151,6 @@ Partial Public Class DlgLin
     Private Sub DlgLin_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         e.Cancel = 0
         Dim frm As New DlgInx
-        Call Me.Dispose()
     End Sub
 
     Private Sub DlgLin_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed

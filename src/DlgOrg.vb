@@ -84,7 +84,6 @@ Public Class DlgOrg
 
         MyDli = New DlgOrg
         Cancel = e.Cancel
-        Me.Dispose()
         e.Cancel = Cancel
 
     End Sub
