@@ -309,6 +309,23 @@ Public Class DlgOrg
     End Sub
 
     '-------------------------------------------------------------
+    '  停止
+    '
+    '-------------------------------------------------------------
+    Private Sub BtnStp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStp.Click
+        Dim Ret As Integer        '関数戻り値
+
+        '減速停止
+        Ret = cp530l1a.hcp530_DecStop _
+                    (hDeviceID, 1)
+        'エラーの場合、エラーメッセージを出力
+        If Ret <> 0 Then
+            MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(Ret))
+        End If
+
+    End Sub
+
+    '-------------------------------------------------------------
     '   ＥＬＳ（グループ）
     '
     '   機能：　ＥＬＳ設定を実施する
