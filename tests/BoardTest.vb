@@ -1,8 +1,8 @@
 Imports System.Diagnostics
 Imports System.Threading
 
-' フォームを使うテストは一つずつ実行する
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' フォームを使うテストは一つずつ、同じスレッドで実行する
+<Assembly: CollectionBehavior(DisableTestParallelization:=True, MaxParallelThreads:=1)>
 
 '=======================================================
 ' テスト共通：毎回 ID 0 の模擬ボード１枚から始め、終わったら画面をすべて閉じる
