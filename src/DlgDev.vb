@@ -86,6 +86,7 @@ Public Class DlgDev
         If rc <> 0 Then
             MessageBox.Show("デバイスオープンできません" + Chr(13) + Chr(10) + _
                             "戻り値：" + Hex(rc))
+            Exit Sub
         End If
 
         ' デバイス情報の表示

@@ -309,7 +309,7 @@ Partial Public Class DlgLin
 
     End Sub
 
-    Private Sub OptYsvon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXsvon.CheckedChanged
+    Private Sub OptYsvon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptYsvon.CheckedChanged
         Dim r As Integer
         Dim Axis As Short
 
@@ -332,6 +332,7 @@ Partial Public Class DlgLin
         Dim length As Short
         Dim strsub As String
         Dim strout As String
+        Dim Tail As Integer = Len(TxtFH.Text) - TxtFH.SelectionStart   'カーソルから末尾までの文字数
         ' Setting Text raises TextChanged again, and the next pass finds a plain number. For
         ' example, "12a3" keeps the digits "123" and becomes 123, and "0040" becomes "40".
         If (IsNumeric(TxtFH.Text)) Then              '数値の場合
@@ -347,6 +348,8 @@ Partial Public Class DlgLin
             Next
             TxtFH.Text = Val(strout)
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtFH.SelectionStart = Math.Max(0, Len(TxtFH.Text) - Tail)
     End Sub
 
     Private Sub TxtXdstnc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtXdstnc.TextChanged
@@ -354,6 +357,7 @@ Partial Public Class DlgLin
         Dim length As Short
         Dim strsub As String
         Dim strout As String
+        Dim Tail As Integer = Len(TxtXdstnc.Text) - TxtXdstnc.SelectionStart   'カーソルから末尾までの文字数
         ' Same filtering as TxtFH_TextChanged; the 8-character limit set in Load bounds the
         ' result.
         If (IsNumeric(TxtXdstnc.Text)) Then              '数値の場合
@@ -369,6 +373,8 @@ Partial Public Class DlgLin
             Next
             TxtXdstnc.Text = Val(strout)
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtXdstnc.SelectionStart = Math.Max(0, Len(TxtXdstnc.Text) - Tail)
     End Sub
 
     Private Sub TxtYdstnc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtYdstnc.TextChanged
@@ -376,6 +382,7 @@ Partial Public Class DlgLin
         Dim length As Integer
         Dim strsub As String
         Dim strout As String
+        Dim Tail As Integer = Len(TxtYdstnc.Text) - TxtYdstnc.SelectionStart   'カーソルから末尾までの文字数
         If (IsNumeric(TxtYdstnc.Text)) Then              '数値の場合
             TxtYdstnc.Text = Val(TxtYdstnc.Text)
         Else                                            '数値以外が入力された場合
@@ -389,6 +396,8 @@ Partial Public Class DlgLin
             Next
             TxtYdstnc.Text = Val(strout)
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtYdstnc.SelectionStart = Math.Max(0, Len(TxtYdstnc.Text) - Tail)
     End Sub
 
 End Class

@@ -431,6 +431,7 @@ Public Class DlgOrg
         Dim j As Short           '
         Dim CharWk As String     '文字列処理用文字型変数
         Dim vv As String
+        Dim Tail As Integer = Len(TxtFH.Text) - TxtFH.SelectionStart   'カーソルから末尾までの文字数
 
         '0-9のみ残すようにする
         If IsNumeric(TxtFH.Text) Then
@@ -453,6 +454,8 @@ Public Class DlgOrg
             TxtFH.Text = CStr(Val(vv))
 
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtFH.SelectionStart = Math.Max(0, Len(TxtFH.Text) - Tail)
 
     End Sub
 

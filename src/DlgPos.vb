@@ -382,6 +382,7 @@ Public Class DlgPos
         Dim Length As Short
         Dim Str As String
         Dim RsltStr As String
+        Dim Tail As Integer = Len(TxtFH.Text) - TxtFH.SelectionStart   'カーソルから末尾までの文字数
         ' Ｘ軸速度
         If IsNumeric(TxtFH.Text) Then
             ' Val reformats the number, for example "007" becomes "7". Setting Text raises
@@ -398,6 +399,8 @@ Public Class DlgPos
             Next i
             TxtFH.Text = Val(RsltStr)
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtFH.SelectionStart = Math.Max(0, Len(TxtFH.Text) - Tail)
     End Sub
 
     Private Sub TxtXdstnc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtXdstnc.TextChanged
@@ -405,6 +408,7 @@ Public Class DlgPos
         Dim Length As Short
         Dim Str As String
         Dim RsltStr As String
+        Dim Tail As Integer = Len(TxtXdstnc.Text) - TxtXdstnc.SelectionStart   'カーソルから末尾までの文字数
         ' Ｘ軸移動量
         If IsNumeric(TxtXdstnc.Text) Then
             TxtXdstnc.Text = Val(TxtXdstnc.Text)
@@ -417,6 +421,8 @@ Public Class DlgPos
             Next i
             TxtXdstnc.Text = Val(RsltStr)
         End If
+        ' 書き換えた後もカーソルを末尾から同じ位置に置く
+        TxtXdstnc.SelectionStart = Math.Max(0, Len(TxtXdstnc.Text) - Tail)
     End Sub
 
 End Class

@@ -156,7 +156,7 @@ Public Function hcp530_DevOpen(ByRef hDeviceID As Int32, _
     ' These are per-axis defaults. The register numbers match the setters below: FL speed 200
     ' (129), FH speed 2000 (130), acceleration rate &H554 = 1364 (131), multiplier 299 (133),
     ' auxiliary speed 200 (155), event mask 1 (172).
-    For sRet = 0 To axis_max
+    For sRet = 0 To axis_max - 1
         nRet = cp530_wReg(hDevID, sRet, 129, 200)
         nRet_ = nRet_ Or nRet
         nRet = cp530_wReg(hDevID, sRet, 130, 2000)
@@ -238,7 +238,7 @@ Public Function hcp530_SetOrgMode(ByVal hDevID As Int32, ByVal axis As Int16, _
     org_mode = org_mode And (Not &HF)
     org_mode = org_mode Or mode
     nRet = cp530_wReg(hDevID, axis, 158, org_mode)
-    hcp530_SetOrgMode = 0
+    hcp530_SetOrgMode = nRet
 
 End Function
 
@@ -1319,6 +1319,10 @@ SyDecStop_OK:
     ' Example: axis = &H90 gives &H900 Or 7 = &H907, sent with 4.
     sRet = (axis * 16 Or 7)
     nRet = cp530_wCmdW(hDevID, 4, sRet)
+    If nRet <> 0 Then
+        hcp530_SyDecStop = nRet
+        Exit Function
+    End If
 
     For sRet = 0 To 7
         If axis And mskTbl(sRet) Then
@@ -1328,7 +1332,7 @@ SyDecStop_OK:
                 Exit Function
             End If
             msk = msk And &HEFFFFFF
-            nRet = cp530_wReg(hDevID, sRet, 135, msk)
+            nRet = cp530_wReg(hDevID, sRet, 151, msk)
             If nRet <> 0 Then
                 hcp530_SyDecStop = nRet
                 Exit Function
@@ -1408,6 +1412,10 @@ SyQuickStop_OK:
     axis = axis And &HF0
     sRet = (axis * 16 Or 7)
     nRet = cp530_wCmdW(hDevID, 4, sRet)
+    If nRet <> 0 Then
+        hcp530_SyQuickStop = nRet
+        Exit Function
+    End If
 
     For sRet = 0 To 7
         If axis And mskTbl(sRet) Then
@@ -1417,7 +1425,7 @@ SyQuickStop_OK:
                 Exit Function
             End If
             msk = msk And &HEFFFFFF
-            nRet = cp530_wReg(hDevID, sRet, 135, msk)
+            nRet = cp530_wReg(hDevID, sRet, 151, msk)
             If nRet <> 0 Then
                 hcp530_SyQuickStop = nRet
                 Exit Function
@@ -1518,7 +1526,7 @@ Public Function hcp530_AccStart(ByVal hDevID As Int32, ByVal axis As Int16) As I
                     Exit Function
                 End If
                 msk = msk And &HFF3FFFF
-                nRet = cp530_wReg(hDevID, sRet, 135, msk)
+                nRet = cp530_wReg(hDevID, sRet, 151, msk)
                 If nRet <> 0 Then
                     hcp530_AccStart = nRet
                     Exit Function
@@ -1607,7 +1615,7 @@ Public Function hcp530_CnstStartFH(ByVal hDevID As Int32, ByVal axis As Int16) A
                     Exit Function
                 End If
                 msk = msk And &HFF3FFFF
-                nRet = cp530_wReg(hDevID, sRet, 135, msk)
+                nRet = cp530_wReg(hDevID, sRet, 151, msk)
                 If nRet <> 0 Then
                     hcp530_CnstStartFH = nRet
                     Exit Function
@@ -1696,7 +1704,7 @@ Public Function hcp530_CnstStartFL(ByVal hDevID As Int32, ByVal axis As Int16) A
                     Exit Function
                 End If
                 msk = msk And &HFF3FFFF
-                nRet = cp530_wReg(hDevID, sRet, 135, msk)
+                nRet = cp530_wReg(hDevID, sRet, 151, msk)
                 If nRet <> 0 Then
                     hcp530_CnstStartFL = nRet
                     Exit Function
@@ -1785,7 +1793,7 @@ Public Function hcp530_CnstStartByDec(ByVal hDevID As Int32, ByVal axis As Int16
                     Exit Function
                 End If
                 msk = msk And &HFF3FFFF
-                nRet = cp530_wReg(hDevID, sRet, 135, msk)
+                nRet = cp530_wReg(hDevID, sRet, 151, msk)
                 If nRet <> 0 Then
                     hcp530_CnstStartByDec = nRet
                     Exit Function

@@ -15,6 +15,7 @@ Public Module hicpd530
     Private Const ERR_HANDLE As Int32 = 1     ' 開いていないハンドル
     Private Const ERR_NODEV As Int32 = 2      ' 該当ボード無し
     Private Const ERR_CMD As Int32 = 3        ' 未知のコマンド
+    Private Const ERR_AXIS As Int32 = 4       ' 無い軸
 
     Public Structure HPCDEVICEINFO
         Public nBusNumber As Int32
@@ -283,7 +284,8 @@ Public Module hicpd530
         Dim b As SimBoard = Brd(hDevID)
         If b Is Nothing Then Return ERR_HANDLE
         If cmd < 128 Or cmd > 191 Then Return ERR_CMD
-        If axis >= 0 And axis <= 7 Then b.Axes(axis).Reg(cmd - 128) = data
+        If axis < 0 Or axis > 7 Then Return ERR_AXIS
+        b.Axes(axis).Reg(cmd - 128) = data
         Return 0
     End Function
 

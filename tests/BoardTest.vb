@@ -47,6 +47,22 @@ Public MustInherit Class BoardTest
         Return v
     End Function
 
+    ' action の間に出たメッセージ（モーダルの画面）を閉じ、出たかどうかを返す
+    Protected Shared Function Dismiss(ByVal action As Action) As Boolean
+        Dim shown As Boolean
+        Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                   shown = True
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        action()
+        t.Dispose()
+        Return shown
+    End Function
+
     ' メニューと同じく IniDev でボードを開いてから画面を表示する
     Protected Shared Function Open(Of T As {Form, New})() As T
         Dim f As New T

@@ -234,6 +234,9 @@ Public Class LibraryTests
         Assert.True(Moving(4) And Moving(5) And Not Moving(6))
         RunAxes(&H84)
         Assert.True(Moving(2) And Moving(7) And Not Moving(3))
+        ' 同時スタート待ちのビットは戻し、動作モードはそのまま
+        Assert.Equal(0, Reg(7, 23) And &H40000)
+        Assert.Equal(Reg(2, 7), Reg(7, 7))
 
         ' FL 定速スタートだけ FL 速度
         Assert.Equal(0, hcp530_WritOpeMode(h, 3, 0))
@@ -272,6 +275,11 @@ Public Class LibraryTests
         Assert.Equal(0, hcp530_SyDecStop(h, 1))
         Assert.True(Not Moving(0) And Moving(1))
         Assert.Equal(&H80000, Reg(0, 28) And &H80000)
+        RunAxes(&H10)
+        Assert.Equal(0, hcp530_SyDecStop(h, &H10))
+        Assert.False(Moving(4))
+        Assert.Equal(0, Reg(4, 23) And &H1000000)
+        Assert.Equal(Reg(0, 7), Reg(4, 7))
 
         RunAxes(&H1)
         Assert.Equal(0, hcp530_SyQuickStop(h, 2))

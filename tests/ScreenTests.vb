@@ -71,6 +71,14 @@ Public Class ScreenTests
         Assert.Equal("", d.LblHndl.Text)
         Assert.True(d.BtnDevInf.Enabled And d.CmbID.Enabled)
         Assert.NotEqual(0, hcp530_DevClose(hDeviceID))
+
+        ' オープンに失敗したらメッセージだけで、ハンドルも情報も出さない
+        Boards(1).BoardCode = &H1234
+        d.BtnDevInf.PerformClick()
+        d.CmbID.SelectedIndex = 1
+        Assert.True(Dismiss(AddressOf d.BtnDevOpn.PerformClick))
+        Assert.Equal("", d.LblHndl.Text & d.LblDev.Text)
+        Assert.False(d.BtnDevCls.Enabled)
     End Sub
 
     <Fact>
@@ -174,6 +182,9 @@ Public Class ScreenTests
         Assert.Equal("123", f.TxtFH.Text)
         f.TxtFH.Text = ""
         Assert.Equal("0", f.TxtFH.Text)
+        ' 続けて打った数字は残った 0 の後ろに入る
+        f.TxtFH.SelectedText = "5"
+        Assert.Equal("5", f.TxtFH.Text)
         Assert.Equal(256, hcp530_WritFHSpd(hDeviceID, 0, 0))
         Assert.Equal(256, hcp530_WritFHSpd(hDeviceID, 0, 65536))
         Assert.Equal(0, hcp530_WritFHSpd(hDeviceID, 0, 65535))
