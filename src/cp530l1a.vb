@@ -896,33 +896,33 @@ Public Function hcp530_SetAuxSpd(ByVal hDevID As Int32, ByVal axis As Int16, _
 End Function
 
 Public Function hcp530_SetAccRate(ByVal hDevID As Int32, ByVal axis As Int16, _
-                        ByVal rate_Renamed As Int32) As Int32
+                        ByVal rate As Int32) As Int32
     Dim nRet As Int32
     If axis < 0 Or axis > 7 Then
         hcp530_SetAccRate = 256
         Exit Function
     End If
-    If rate_Renamed = 0 Or 65535 < rate_Renamed Then
+    If rate = 0 Or 65535 < rate Then
         hcp530_SetAccRate = 256
         Exit Function
     End If
-    nRet = cp530_wReg(hDevID, axis, 131, rate_Renamed)
+    nRet = cp530_wReg(hDevID, axis, 131, rate)
     hcp530_SetAccRate = nRet
 
 End Function
 
 Public Function hcp530_SetDecRate(ByVal hDevID As Int32, ByVal axis As Int16, _
-                                ByVal rate_Renamed As Int32) As Int32
+                                ByVal rate As Int32) As Int32
     Dim nRet As Int32
     If axis < 0 Or axis > 7 Then
         hcp530_SetDecRate = 256
         Exit Function
     End If
-    If 65535 < rate_Renamed Then
+    If 65535 < rate Then
         hcp530_SetDecRate = 256
         Exit Function
     End If
-    nRet = cp530_wReg(hDevID, axis, 132, rate_Renamed)
+    nRet = cp530_wReg(hDevID, axis, 132, rate)
     hcp530_SetDecRate = nRet
 End Function
 
@@ -1945,7 +1945,7 @@ Public Function hcp530_PMOff(ByVal hDevID As Int32, ByVal axis As Int16) As Int3
     hcp530_PMOff = nRet
 End Function
 
-Public Function hcp530_CalAccRate(ByRef rate_Renamed As Int32, ByVal dwtime As Int32, _
+Public Function hcp530_CalAccRate(ByRef rate As Int32, ByVal dwtime As Int32, _
                                 ByVal fh As Int32, ByVal fl As Int32, _
                                 ByVal pro As Int16, ByVal s As Int16) As Int32
     Dim dRate, dTime As Double
@@ -1977,23 +1977,23 @@ Public Function hcp530_CalAccRate(ByRef rate_Renamed As Int32, ByVal dwtime As I
         dRate = 4.9152 * 10 ^ 6 * dRate - 1
         ' CInt rounds to the nearest integer, with ties to even. It throws OverflowException when
         ' the value exceeds the Int32 range, and that happens before the range check below.
-        rate_Renamed = CInt(dRate)
+        rate = CInt(dRate)
     ElseIf pro <> 0 Then
         dRate = dTime / Math.Abs(fh - fl)
         ' The profile case uses half the factor. With fh 2000, fl 200 and dwtime 100 it gives
         ' 135.53, stored as 136.
         dRate = 2.4576 * 10 ^ 6 * dRate - 1
-        rate_Renamed = CInt(dRate)
+        rate = CInt(dRate)
     Else
         dRate = dTime / Math.Abs(fh - fl)
         ' Example: fh 2000, fl 200, dwtime 100 gives 0.1 / 1800 * 4915200 - 1 = 272.07, stored as
         ' 272.
         dRate = 4.9152 * 10 ^ 6 * dRate - 1
-        rate_Renamed = CInt(dRate)
+        rate = CInt(dRate)
     End If
-    ' rate_Renamed is already written when it is rejected here, so the caller receives the
+    ' rate is already written when it is rejected here, so the caller receives the
     ' out-of-range value together with 256.
-    If rate_Renamed > 65535 Or rate_Renamed <= 0 Then
+    If rate > 65535 Or rate <= 0 Then
         hcp530_CalAccRate = 256
         Exit Function
     End If
