@@ -11,17 +11,6 @@ Public Class DlgDev
 
     End Sub
 
-    ' フォームが閉じる時
-    Private Sub DlgDev_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim Cancel As Short
-        Dim FrmINIt As New DlgDev
-
-        Cancel = e.Cancel
-
-        e.Cancel = Cancel
-
-    End Sub
-
     ' フォームがクローズした後
     Private Sub DlgDev_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' The stop is issued through hDeviceID, so it must come before hcp530_DevClose.
@@ -42,7 +31,6 @@ Public Class DlgDev
     Private Sub BtnDevInf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDevInf.Click
         Dim rc As Integer           ' 戻り値
         Dim i As Short              ' 制御用
-        Dim Cmb As New ComboBox     ' コンボボックスのサブルーチンへの受け渡し用
 
         ' デバイス情報を取得する
         rc = hcp530_GetDevInfo(gCnt, gHpcDevInfo(0))    ' デバイス情報

@@ -11,7 +11,6 @@ Partial Public Class DlgLin
         Dim ErrorSts As Integer
         Dim EventSts As Integer
         Dim Pos As Integer
-        Dim col As New System.Drawing.Color
         Dim psd As Integer
 
         Dim Sts As Short
@@ -150,7 +149,6 @@ Partial Public Class DlgLin
 
     Private Sub DlgLin_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         e.Cancel = 0
-        Dim frm As New DlgInx
     End Sub
 
     Private Sub DlgLin_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed

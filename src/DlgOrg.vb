@@ -74,21 +74,6 @@ Public Class DlgOrg
     End Sub
 
     '-------------------------------------------------------------
-    '   フォームアンロード
-    '
-    '   機能：　本画面を閉じる
-    '-------------------------------------------------------------
-    Private Sub DlgOrg_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim Cancel As Short
-        Dim MyDli As DlgOrg
-
-        MyDli = New DlgOrg
-        Cancel = e.Cancel
-        e.Cancel = Cancel
-
-    End Sub
-
-    '-------------------------------------------------------------
     '   X軸データ更新画面アンロード時処理
     '
     '   機能：前画面へ遷移する。
@@ -376,9 +361,6 @@ Public Class DlgOrg
     '-------------------------------------------------------------
     Private Sub OptXols_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXols.CheckedChanged
         Dim Ret As Integer        '関数戻り値
-        Dim i As Short
-
-        i = sender.TabIndex
 
         ' ＯＬＳ設定
         Ret = cp530l1a.hcp530_SetOls _
@@ -470,7 +452,6 @@ Public Class DlgOrg
         Dim Event1 As Integer     '割り込み要因
         Dim Ctr As Integer        '現在位置
         Dim Spd As Integer       '現在速度
-        Dim Col As Color          '色づけ用
         Dim SubSts As Short       '軸副ステータス
         Dim MainSts As Short      '軸主ステータス
 

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 ''' <summary>
 ''' Test dialog for one axis: sets distance and speed, starts moves, and polls the board every timer
 ''' tick to show end cause, inputs, position and speed.
@@ -26,7 +25,6 @@ Public Class DlgPos
 
     Private Sub PosStsTmr_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PosStsTmr.Tick
         Dim Ctr, EvSts, ErSts, ret As Integer
-        Dim labColor As Color
         Dim ucMainSts, ucSubSts As Short
 
         ' デバイスステータスの取得
@@ -152,13 +150,6 @@ Public Class DlgPos
         AddHandler rbtnXalm(1).Click, AddressOf OptXalm_CheckedChanged
         AddHandler rbtnXsvon(0).Click, AddressOf OptXsvon_CheckedChanged
         AddHandler rbtnXsvon(1).Click, AddressOf OptXsvon_CheckedChanged
-
-    End Sub
-
-    Private Sub DlgPos_FormClosing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
-        Dim newDlg As DlgPos
-        newDlg = New DlgPos
-        newDlg.Dispose()
 
     End Sub
 

@@ -473,7 +473,7 @@ Public Function hcp530_SetEz(ByVal hDevID As Int32, _
     End If
     msk = msk And (Not &HF0)
     ' The count goes into bits 4–7, so count 3 gives &H30.
-    msk = msk Or (CInt(count) * &H10)
+    msk = msk Or (count * &H10)
     ' The count is written before the polarity. If the read below fails, the count has already
     ' changed.
     nRet = cp530_wReg(hDevID, axis, 158, msk)
