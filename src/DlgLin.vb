@@ -11,7 +11,7 @@ Partial Public Class DlgLin
         Dim ErrorSts As Integer
         Dim EventSts As Integer
         Dim Pos As Integer
-        Dim psd As Integer
+        Dim Spd As Integer
 
         Dim Sts As Short
         Dim Sub_Sts As Short
@@ -82,9 +82,9 @@ Partial Public Class DlgLin
         r = hcp530_ReadCtr(hDeviceID, 1, 1, Pos)
         If r = 0 Then LblYpos.Text = Pos
         '現在速度X軸
-        r = hcp530_ReadSpd(hDeviceID, 0, psd)
+        r = hcp530_ReadSpd(hDeviceID, 0, Spd)
         ' Only the axis 0 speed is read, and it is shown as the composite speed.
-        If r = 0 Then LblXspd.Text = psd
+        If r = 0 Then LblXspd.Text = Spd
     End Sub
 
     Private Sub DlgLin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -235,13 +235,13 @@ Partial Public Class DlgLin
 
     Private Sub OptXels_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXels.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
         ' The clicked button's TabIndex, 0 or 1, is the value written, so renumbering the tab
         ' order changes what is sent.
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
-        r = hcp530_SetEls(hDeviceID, 0, Axis, 0)
+        r = hcp530_SetEls(hDeviceID, 0, mode, 0)
         If r <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(r))
             Exit Sub
@@ -250,11 +250,11 @@ Partial Public Class DlgLin
 
     Private Sub OptYels_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptYels.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
-        r = hcp530_SetEls(hDeviceID, 1, Axis, 0)
+        r = hcp530_SetEls(hDeviceID, 1, mode, 0)
         If r <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(r))
             Exit Sub
@@ -263,11 +263,11 @@ Partial Public Class DlgLin
 
     Private Sub OptXalm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXalm.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
-        r = hcp530_SetSvAlm(hDeviceID, 0, Axis, 0)
+        r = hcp530_SetSvAlm(hDeviceID, 0, mode, 0)
         If r <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(r))
             Exit Sub
@@ -276,11 +276,11 @@ Partial Public Class DlgLin
 
     Private Sub OptYalm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptYalm.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
-        r = hcp530_SetSvAlm(hDeviceID, 1, Axis, 0)
+        r = hcp530_SetSvAlm(hDeviceID, 1, mode, 0)
         If r <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(r))
             Exit Sub
@@ -289,13 +289,13 @@ Partial Public Class DlgLin
 
     Private Sub OptXsvon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXsvon.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
         ' TabIndex 1 (ON) turns the servo on and 0 (OFF) turns it off. This handler passes 1; the
         ' Y handler passes 2.
-        If (Axis <> 0) Then
+        If (mode <> 0) Then
             r = hcp530_SvOn(hDeviceID, 1)
         Else
             r = hcp530_SvOff(hDeviceID, 1)
@@ -309,11 +309,11 @@ Partial Public Class DlgLin
 
     Private Sub OptYsvon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptYsvon.CheckedChanged
         Dim r As Integer
-        Dim Axis As Short
+        Dim mode As Short
 
-        Axis = sender.TabIndex
+        mode = sender.TabIndex
 
-        If (Axis <> 0) Then
+        If (mode <> 0) Then
             r = hcp530_SvOn(hDeviceID, 2)
         Else
             r = hcp530_SvOff(hDeviceID, 2)

@@ -317,15 +317,15 @@ Public Class DlgOrg
     '-------------------------------------------------------------
     Private Sub OptXels_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXels.CheckedChanged
         Dim Ret As Integer        '関数戻り値
-        Dim i As Short
+        Dim mode As Short
 
         ' TabIndex doubles as the logic value sent to the board. The designer gives the B接 buttons
         ' 0 and the A接 buttons 1, so changing tab order in the designer changes what is written.
-        i = sender.TabIndex
+        mode = sender.TabIndex
 
         ' +ELS設定
         Ret = cp530l1a.hcp530_SetEls _
-                    (hDeviceID, 0, i, 0)
+                    (hDeviceID, 0, mode, 0)
         'エラーの場合、エラーメッセージを出力
         If Ret <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(Ret))
@@ -340,13 +340,13 @@ Public Class DlgOrg
     '-------------------------------------------------------------
     Private Sub OptXalm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXalm.CheckedChanged
         Dim Ret As Integer        '関数戻り値
-        Dim i As Short
+        Dim mode As Short
 
-        i = sender.TabIndex
+        mode = sender.TabIndex
 
         ' ＳＶアラーム信号設定
         Ret = cp530l1a.hcp530_SetSvAlm _
-                    (hDeviceID, 0, i, 0)
+                    (hDeviceID, 0, mode, 0)
         'エラーの場合、エラーメッセージを出力
         If Ret <> 0 Then
             MessageBox.Show("エラーが発生しました!" & vbCrLf & "戻り値：" & Hex(Ret))
@@ -380,14 +380,14 @@ Public Class DlgOrg
     '-------------------------------------------------------------
     Private Sub OptXsvon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptXsvon.CheckedChanged
         Dim Ret As Integer        '関数戻り値
-        Dim i As Short
+        Dim mode As Short
 
         ' TabIndex is 1 on the ON button and 0 on the OFF button, so it chooses between SvOn and
         ' SvOff.
-        i = sender.TabIndex
+        mode = sender.TabIndex
 
         '設定実行
-        If i <> 0 Then
+        If mode <> 0 Then
             Ret = cp530l1a.hcp530_SvOn _
                         (hDeviceID, 1)
         Else
