@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports hicpd530
-Imports cp530l1a
 Module spc53003Module
 	
     Public hDeviceID As Integer
